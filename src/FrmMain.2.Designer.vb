@@ -1,0 +1,52 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents TabTrafic As System.Windows.Forms.TabPage
+    Friend WithEvents TCP_Cliend As System.Windows.Forms.TabPage
+    Friend WithEvents GroupServerSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ConsoleSet As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBoxConsleSettings As System.Windows.Forms.GroupBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Button_Set_Reader As System.Windows.Forms.Button
+    Friend WithEvents CheckMain As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckCRC16 As System.Windows.Forms.CheckBox
+    Friend WithEvents TextNewAddr As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox_Addr As System.Windows.Forms.TextBox
+    Friend WithEvents GroupConsoles As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckScanEnable As System.Windows.Forms.CheckBox
+    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents Timer1 As System.Windows.Forms.Timer
+    Friend WithEvents Button_Test As System.Windows.Forms.Button
+    Friend WithEvents BackgroundWorker2 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents TimerOnline As System.Windows.Forms.Timer
+    Friend WithEvents ButClearList As System.Windows.Forms.Button
+    Friend WithEvents TimerFTDI As System.Windows.Forms.Timer
+    Friend WithEvents BackgroundWorkerFTDI As System.ComponentModel.BackgroundWorker
+    Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
+    Friend WithEvents Butt_Mprog As System.Windows.Forms.Button
+    Friend WithEvents TabDisplays As System.Windows.Forms.TabPage
+    Friend WithEvents GroupBoxDisplays As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBoxMainDisplay1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ChkNumericDisp1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CombMainCharacters1 As System.Windows.Forms.ComboBox
+    Friend WithEvents GroupBoxSetDisplay As System.Windows.Forms.GroupBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents ButtonSetDisplay As System.Windows.Forms.Button
+    Friend WithEvents TextBoxNewAddrDisp As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxOldAddrDisp As System.Windows.Forms.TextBox
+    Friend WithEvents GroupBoxMainDisplay2 As System.Windows.Forms.GroupBox
+    Friend WithEvents CombMainCharacters2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboMainLines2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ChkNumericDisp2 As System.Windows.Forms.CheckBox
+    Friend WithEvents BtnRefrDispOnline As System.Windows.Forms.Button
+    Friend WithEvents Timer2 As System.Windows.Forms.Timer
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents GreekToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnglishToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents c As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ContextOptionDisplay As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripComboDisplay As System.Windows.Forms.ToolStripComboBox
+End Class

@@ -1,0 +1,59 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents radEnglish As System.Windows.Forms.RadioButton
+    Friend WithEvents RadGreek As System.Windows.Forms.RadioButton
+    Friend WithEvents TabQueue As System.Windows.Forms.TabPage
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents MainYes As System.Windows.Forms.CheckBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripDisplays As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripKeypads As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripPrinters As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents LEDOldServer As System.Windows.Forms.PictureBox
+    Friend WithEvents Dispensers As System.Windows.Forms.TabPage
+    Friend WithEvents GroupDispenser1 As System.Windows.Forms.GroupBox
+    Friend WithEvents LedDispenser1 As System.Windows.Forms.PictureBox
+    Friend WithEvents BtnTestTicket As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxTicketMessage As System.Windows.Forms.TextBox
+    Friend WithEvents BtnSetClockPrinter As System.Windows.Forms.Button
+    Friend WithEvents BtnSynchPrinter As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxTicketTitle As System.Windows.Forms.TextBox
+    Public WithEvents ChkMainDisp1 As System.Windows.Forms.CheckBox
+    Public WithEvents ChkMainDisp2 As System.Windows.Forms.CheckBox
+    Friend WithEvents BtnClearTree As System.Windows.Forms.Button
+    Friend WithEvents CheckPrinter1 As System.Windows.Forms.CheckBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ExitQueueTerminalToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupClients As System.Windows.Forms.GroupBox
+    Friend WithEvents CheckServer As System.Windows.Forms.CheckBox
+    Friend WithEvents lbClients As System.Windows.Forms.ListBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents PcSound As System.Windows.Forms.CheckBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents TextBoxCatLetters As System.Windows.Forms.TextBox
+    Friend WithEvents BtnCategSet As System.Windows.Forms.Button
+    Friend WithEvents BtnSetLastTickets As System.Windows.Forms.Button
+    Friend WithEvents TimeoutTimer As System.Windows.Forms.Timer
+    Friend WithEvents LblHost As System.Windows.Forms.Label
+    Friend WithEvents SerialMoniror As System.Windows.Forms.Label
+    Public WithEvents MainTab As System.Windows.Forms.TabControl
+    Friend WithEvents ComboMainLines1 As System.Windows.Forms.ComboBox
+    Friend WithEvents LinkLabel2 As System.Windows.Forms.LinkLabel
+    Friend WithEvents ButSettings As System.Windows.Forms.Button
+    Friend WithEvents CheckPrintCompany As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckSubMessage As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckPrintAverage As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckPrintWaiting As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckPrintLetter As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckPrintTime As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckPrintCategory As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckPrintTitle As System.Windows.Forms.CheckBox
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+
+End Class

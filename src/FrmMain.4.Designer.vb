@@ -1,0 +1,55 @@
+Partial Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBoxAverageWait As TextBox
+    Friend WithEvents TextBoxWaiting As TextBox
+    Friend WithEvents TextBoxInitAverage As TextBox
+    Friend WithEvents Label13 As Label
+    Public WithEvents ToolTip1 As ToolTip
+    Friend WithEvents ButtUpdate As Button
+    Friend WithEvents PictureBox1 As PictureBox
+    Friend WithEvents PictureBox2 As PictureBox
+    Friend WithEvents PictureBox3 As PictureBox
+    Friend WithEvents PicSound As PictureBox
+    Friend WithEvents Database As TabPage
+    Friend WithEvents PictureBox4 As PictureBox
+    Friend WithEvents DataGridView1 As DataGridView
+    Friend WithEvents CheckDatabase As CheckBox
+    Friend WithEvents ButtDbShow As Button
+    Friend WithEvents BtnAppFolder As Button
+    Friend WithEvents DateTimePicker2 As DateTimePicker
+    Friend WithEvents DateTimePicker1 As DateTimePicker
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ButtPrint As Button
+    Friend WithEvents btnPreview As Button
+    Friend WithEvents LabelPrinting As Label
+    Friend WithEvents Label15 As Label
+    Friend WithEvents Label14 As Label
+    Friend WithEvents PictureBox5 As PictureBox
+    Friend WithEvents AutoClose As CheckBox
+    Friend WithEvents CheckDispLetter As CheckBox
+    Friend WithEvents ComboTypeData As ComboBox
+    Friend WithEvents ButtonDoFTP As Button
+    Friend WithEvents TextFTPClientTitle As TextBox
+    Friend WithEvents GroupBoxFTP As GroupBox
+    Friend WithEvents CheckFTP_Enable As CheckBox
+    Friend WithEvents Label16 As Label
+    Friend WithEvents TextFTPPass As TextBox
+    Friend WithEvents Label17 As Label
+    Friend WithEvents TextFTPClientAddress As TextBox
+    Friend WithEvents Label18 As Label
+    Friend WithEvents Label19 As Label
+    Friend WithEvents TextFTPFile As TextBox
+    Friend WithEvents LabelFTPStatus As Label
+    Friend WithEvents BackgroundWorkerFTP As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ScanDisplaysChek As CheckBox
+    Friend WithEvents BackgroundWorkerScanDisplays As System.ComponentModel.BackgroundWorker
+    Friend WithEvents ButClearAll As Button
+    Friend WithEvents GroupBox1 As GroupBox
+    Friend WithEvents Label10 As Label
+    Friend WithEvents DisplayOnOff As Button
+    Friend WithEvents TextTestDisAddr As TextBox
+    Friend WithEvents ButTestDisplay As Button
+    Friend WithEvents GroupBox2 As GroupBox
+    Friend WithEvents CheckScreen2 As CheckBox
+End Class

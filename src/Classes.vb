@@ -191,9 +191,9 @@ Public Class ConnectedClient
     ''' The writer is flushed but not disposed, because disposing it would also close the client's
     ''' network stream.
     ''' </summary>
-    Public Sub SendMessage(ByVal msg As String)
+    Public Sub SendMessage(ByVal msg As String, Optional ByVal encoding As Text.Encoding = Nothing)
         Try
-            Dim writer As New IO.StreamWriter(mClient.GetStream)
+            Dim writer As New IO.StreamWriter(mClient.GetStream, If(encoding, New Text.UTF8Encoding(False)))
             writer.Write(msg)
             writer.Flush()
         Catch ex As Exception

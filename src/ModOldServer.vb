@@ -237,7 +237,7 @@ Module ModOldServer
             ' A TCP client logged in as e.g. "DISPLAY.07" takes the call instead of the legacy
             ' send path.
             Dim displayUsername As String = "DISPLAY." & Format(ID, "00")
-            For Each client In FrmMain.clients
+            For Each client As ConnectedClient In FrmMain.clients
                 If client.Username = displayUsername Then
                     Dim theIstruction As New clsPOSinfo.StaticScreenRow
                     theIstruction.Queue = Queue

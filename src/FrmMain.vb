@@ -165,7 +165,7 @@ Partial Public Class FrmMain
         addr = Dns.GetHostAddresses(strHostName)
         strHostIP = addr.FirstOrDefault(Function(address) address.AddressFamily = AddressFamily.InterNetwork)?.ToString
         LblHost.Text = strHostName & "  " & strHostIP
-        SetLanguage(GetSetting("Queue_Terminal", "StartUp", "MainLanguage", Mainlanguage))
+        SetLanguage(GetSetting("Queue_Terminal", "StartUp", "MainLanguage", Module1.Mainlanguage))
     End Sub
 
     Private Sub SaveControl(sender As Object, e As EventArgs)
@@ -819,7 +819,8 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub RadLanguage_CheckedChanged(sender As Object, e As EventArgs) Handles RadGreek.CheckedChanged, radEnglish.CheckedChanged
-        If sender.Checked Then SetLanguage(If(sender Is RadGreek, "Greek", "English"))
+        ' The designer checks radEnglish before the load has set the saved language.
+        If sender.Checked AndAlso MainLanguage IsNot Nothing Then SetLanguage(If(sender Is RadGreek, "Greek", "English"))
     End Sub
 
     ''' <summary>
@@ -828,10 +829,12 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub SetLanguage(language As String)
         If language = MainLanguage Then Exit Sub
-        Mainlanguage = language
+        ' The captions on show are in the language set last, or at the start in the UI culture's.
+        Dim before As CultureInfo = Thread.CurrentThread.CurrentUICulture
+        If MainLanguage IsNot Nothing Then before = New CultureInfo(If(MainLanguage = "Greek", "el", "en"))
+        Module1.Mainlanguage = language
         MainLanguage = language
         SaveSetting("Queue_Terminal", "StartUp", "MainLanguage", language)
-        Dim before As CultureInfo = Thread.CurrentThread.CurrentUICulture
         Thread.CurrentThread.CurrentUICulture = New CultureInfo(If(language = "Greek", "el", "en"))
         Dim resources As New ComponentResourceManager(GetType(FrmMain))
         Translate(resources, before, Me, "$this")

@@ -563,9 +563,9 @@ Module Module1
 
         If NameCodePage = "windows-1251" Then
         End If
-        ' Each encoded byte becomes one character, so a byte-per-character printer path receives
-        ' the target code page bytes.
-        Text_Encoding = System.Text.Encoding.Default.GetString(buffer)
+        ' Each encoded byte becomes the character of the same number (ISO-8859-1, on every system),
+        ' so the printer path, which writes one byte per character, sends the target code page bytes.
+        Text_Encoding = System.Text.Encoding.GetEncoding("iso-8859-1").GetString(buffer)
 
     End Function
     ''' <summary>

@@ -125,11 +125,11 @@ Public Class clsPOSinfo
 End Class
 
 Public Class ConnectedClient
-    Public Sub New(ByVal client As Net.Sockets.TcpClient, ByVal parentForm As FrmMain)
+    Public Sub New(ByVal client As Net.Sockets.TcpClient, ByVal parentForm As FrmMain, ByVal received As dataReceivedEventHandler)
         mParentForm = parentForm
         mClient = client
-        ' Reading starts before the constructor returns, so data that arrives before a
-        ' dataReceived handler is attached raises the event with no listener.
+        ' The handler is attached before reading starts, so no data arrives unheard.
+        AddHandler dataReceived, received
         mClient.GetStream.BeginRead(readBuffer, 0, BYTES_TO_READ, AddressOf doRead, Nothing)
     End Sub
 

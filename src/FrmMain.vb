@@ -201,7 +201,8 @@ Partial Public Class FrmMain
     End Sub
 
     Public Sub CheckDisplay_MouseClick(sender As Object, e As EventArgs)
-        CheckDisplayPointed = checkDisplay.IndexOf(sender) + 1
+        ' The display whose menu is open stays the pointed one.
+        If Not ContextOptionDisplay.Visible Then CheckDisplayPointed = checkDisplay.IndexOf(sender) + 1
     End Sub
 
     Public Sub CheckClient_Checked(sender As Object, e As EventArgs)
@@ -255,14 +256,13 @@ Partial Public Class FrmMain
             Catch ex As Exception
                 Exit Do
             End Try
-            Dim device As New ConnectedClient(incoming, Me)
-            OnUiThread(Sub() clients.Add(device))
-            AddHandler device.dataReceived, Sub(sender, message) OnUiThread(Sub() ClientData(sender, message))
+            Dim device As New ConnectedClient(incoming, Me, Sub(sender, message) OnUiThread(Sub() ClientData(sender, message)))
         Loop
     End Sub
 
     ''' <summary>
-    ''' Joins a client's chunks into messages. Its first message is its name.
+    ''' Joins a client's chunks into messages. Its first message is its name, and with it the
+    ''' client joins clients.
     ''' </summary>
     Private Sub ClientData(sender As ConnectedClient, message As String)
         Dim messages() As String = (If(pending.ContainsKey(sender), pending(sender), "") & message).Split("|"c)
@@ -270,6 +270,7 @@ Partial Public Class FrmMain
         For Each complete As String In messages.Take(messages.Length - 1)
             If sender.Username Is Nothing Then
                 sender.Username = complete.Trim
+                clients.Add(sender)
                 lbClients.Items.Add(sender.Username)
                 ShowDevice(sender.Username, sender)
             Else
@@ -668,7 +669,7 @@ Partial Public Class FrmMain
 
     Private Sub PicSound_Click(sender As Object, e As EventArgs) Handles PicSound.Click
         Try
-            My.Computer.Audio.Play(LabelSoundFile.Text, AudioPlayMode.Background)
+            My.Computer.Audio.Play(LabelSoundFile.Text, AudioPlayMode.WaitToComplete)
         Catch ex As Exception
             Log("Error in sound system: " & ex.Message)
         End Try
@@ -788,16 +789,19 @@ Partial Public Class FrmMain
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         Dim page As pageDetails = pages(I)
         Dim top As Integer = e.MarginBounds.Top
+        ' Drawn in points (0.72 to a hundredth of an inch): Mono's printing sets text in points
+        ' whatever the page unit.
+        e.Graphics.PageUnit = GraphicsUnit.Point
         ' Row startRow - 1 stands for the column headers, printed on every page.
         For row As Integer = page.startRow - 1 To page.startRow + page.rows - 1
             Dim left As Integer = e.MarginBounds.Left
             Dim height As Integer = If(row < page.startRow, DataGridView1.ColumnHeadersHeight, DataGridView1.Rows(row).Height)
             For col As Integer = page.startCol To page.startCol + page.columns - 1
-                Dim cell As New Rectangle(left, top, DataGridView1.Columns(col).Width, height)
-                e.Graphics.DrawRectangle(Pens.Black, cell)
+                Dim cell As New RectangleF(left * 0.72F, top * 0.72F, DataGridView1.Columns(col).Width * 0.72F, height * 0.72F)
+                e.Graphics.DrawRectangle(Pens.Black, cell.X, cell.Y, cell.Width, cell.Height)
                 e.Graphics.DrawString(If(row < page.startRow, DataGridView1.Columns(col).HeaderText, CStr(DataGridView1.Rows(row).Cells(col).FormattedValue)),
                                       DataGridView1.Font, Brushes.Black, cell)
-                left += cell.Width
+                left += DataGridView1.Columns(col).Width
             Next
             top += height
         Next

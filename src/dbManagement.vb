@@ -14,14 +14,21 @@ Friend Class dbManagement
             AllCalls.Columns.Add(column, GetType(Integer))
         Next
         AllCalls.Columns.Add("Category", GetType(String))
-        If File.Exists(FileName) Then AllCalls.ReadXml(FileName)
+        ' Through a stream: given a name, ReadXml takes it for a URI.
+        If File.Exists(FileName) Then
+            Using reader As New StreamReader(FileName)
+                AllCalls.ReadXml(reader)
+            End Using
+        End If
     End Sub
 
     Public Sub SaveCall(NewCall As structAllCalls)
         NewCall.AA = AllCalls.Rows.Count + 1
         AllCalls.Rows.Add(NewCall.AA, NewCall.RecTime, NewCall.CategoryNr, NewCall.ConsolePC, NewCall.Console, NewCall.TicketNr, NewCall.Category)
         Directory.CreateDirectory(DB_Folder)
-        AllCalls.WriteXml(FileName, XmlWriteMode.WriteSchema)
+        Using writer As New StreamWriter(FileName)
+            AllCalls.WriteXml(writer, XmlWriteMode.WriteSchema)
+        End Using
     End Sub
 
     ''' <summary>

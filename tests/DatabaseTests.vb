@@ -17,7 +17,9 @@ Public Class DatabaseTests
                               Program.Form.ComboTypeData.SelectedIndex = view
                               Program.Click(Program.Form.ButtDbShow)
                               Dim table As DataTable = Program.Form.DataGridView1.DataSource
-                              Return table.Rows.Cast(Of DataRow).Select(Function(row) String.Join(",", row.ItemArray.Skip(If(view = 0, 2, 0)))).ToArray
+                              ' Without the call that the restart test makes on console 5, category 8.
+                              Return table.Rows.Cast(Of DataRow).Select(Function(row) String.Join(",", row.ItemArray.Skip(If(view = 0, 2, 0)))).
+                                  Where(Function(row) Not row.StartsWith("Category 8") AndAlso Not row.StartsWith("5,")).ToArray
                           End Function)
     End Function
 

@@ -52,19 +52,27 @@ Public Class StartAndServerTests
 
     <Fact>
     Public Sub AGeneratedControlsSavedStateSurvivesARestart()
-        Program.Ui(Sub() checkReader(4).CheckState = CheckState.Checked)
+        Program.Ui(Sub()
+                       checkReader(4).CheckState = CheckState.Checked
+                       ComboConsole(4).SelectedIndex = 7
+                       Program.Form.CheckDatabase.Checked = True
+                   End Sub)
+        Using keypad As New Device(Program, "CONSOLE.05")
+            keypad.Key("NEXT")
+            Assert.Equal("Category 8 / Number: 0001", keypad.Lcd())
+        End Using
         Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\VB and VBA Program Settings\Queue_Terminal\StartUp").Flush()
         Dim saved As String = Path.Combine(Environment.GetEnvironmentVariable("HOME"), ".mono", "registry")
         RunningProgram.WaitUntil(Function() Directory.GetFiles(saved, "values.xml", SearchOption.AllDirectories).Any(Function(file) IO.File.ReadAllText(file).Contains("""CheckReader4""")))
-        ' A second start, with its own HOME holding what the first one saved (its server on, on the
-        ' default port 8000).
+        ' A second start in the same folder (the calls recorded), with its own HOME holding the
+        ' settings that the first one saved (its server on, on the default port 8000).
         Dim home As String = Path.Combine(Program.Folder, "restart")
         For Each file As String In Directory.GetFiles(saved, "*", SearchOption.AllDirectories)
             Dim copy As String = Path.Combine(home, ".mono", "registry", file.Substring(saved.Length + 1))
             Directory.CreateDirectory(Path.GetDirectoryName(copy))
             IO.File.Copy(file, copy, True)
         Next
-        Dim start As New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "QueueTerminal.exe")) With {.UseShellExecute = False, .WorkingDirectory = home}
+        Dim start As New ProcessStartInfo(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "QueueTerminal.exe")) With {.UseShellExecute = False, .WorkingDirectory = Program.Folder}
         start.EnvironmentVariables("HOME") = home
         Using restarted As Process = Process.Start(start)
             Try
@@ -77,7 +85,7 @@ Public Class StartAndServerTests
                                              Return keypad IsNot Nothing
                                          End Function, 60)
                 keypad.Key("REFRESH")
-                Assert.Equal("Category 1 / Queue Nr: 0", keypad.Lcd(30))
+                Assert.Equal("Category 8 / Queue Nr: 0", keypad.Lcd(30))
             Finally
                 restarted.Kill()
             End Try

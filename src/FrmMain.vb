@@ -889,7 +889,18 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub OpenVendorSite(sender As Object, e As EventArgs) Handles LinkLabel2.LinkClicked, PictureBox5.Click
-        Process.Start("https://app.queueservice.example")
+        OpenWithShell("https://app.queueservice.example")
+    End Sub
+
+    ''' <summary>
+    ''' Opens a site or folder with the system's handler; where there is none, says so in ListBox1.
+    ''' </summary>
+    Private Sub OpenWithShell(target As String)
+        Try
+            Process.Start(target)
+        Catch ex As Win32Exception
+            Log("Cannot open " & target & ": " & ex.Message)
+        End Try
     End Sub
 
     Private Sub ButClearList_Click(sender As Object, e As EventArgs) Handles ButClearList.Click
@@ -897,6 +908,6 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub BtnAppFolder_Click(sender As Object, e As EventArgs) Handles BtnAppFolder.Click
-        Process.Start(Application.StartupPath)
+        OpenWithShell(Application.StartupPath)
     End Sub
 End Class

@@ -344,7 +344,10 @@ Partial Public Class FrmMain
         End Select
     End Sub
 
-    Private Shared Function ToXml(record As Object) As String
+    ''' <summary>
+    ''' A record as the devices and the old server exchange it (the device stand-ins use it too).
+    ''' </summary>
+    Public Shared Function ToXml(record As Object) As String
         Dim empty As New XmlSerializerNamespaces
         empty.Add("", "")
         Dim theWriter As New StringWriter
@@ -355,7 +358,7 @@ Partial Public Class FrmMain
         Return xml.Substring(xml.IndexOf("?>") + 2).Trim
     End Function
 
-    Private Shared Function FromXml(Of T)(xml As String) As T
+    Public Shared Function FromXml(Of T)(xml As String) As T
         Return CType(New XmlSerializer(GetType(T)).Deserialize(New StringReader(xml)), T)
     End Function
 

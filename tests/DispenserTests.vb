@@ -13,7 +13,7 @@ Public Class DispenserTests
     End Sub
 
     Private Shared Sub TakeTicket(printer As Device, category As Integer)
-        printer.Send(Device.ToXml(New clsPOSinfo.PosTicket With {.CategoryNr = category.ToString}))
+        printer.Send(FrmMain.ToXml(New clsPOSinfo.PosTicket With {.CategoryNr = category.ToString}))
     End Sub
 
     <Fact>

@@ -3,7 +3,6 @@ Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
-Imports System.Xml.Serialization
 
 ''' <summary>
 ''' The program, started once for all tests as a user starts it (the VB application framework,
@@ -158,7 +157,7 @@ Public Class Device
     ''' Presses a keypad key: the Console record of this CONSOLE.nn.
     ''' </summary>
     Public Sub Key(instruction As String, Optional queue As String = Nothing)
-        Send(ToXml(New ModOldClasses.Console With {.id = CInt(Name.Substring(Name.IndexOf(".") + 1)), .instruction = instruction, .queue = queue}))
+        Send(FrmMain.ToXml(New ModOldClasses.Console With {.id = CInt(Name.Substring(Name.IndexOf(".") + 1)), .instruction = instruction, .queue = queue}))
     End Sub
 
     Public Function Receive(Optional seconds As Integer = 10) As String
@@ -168,7 +167,7 @@ Public Class Device
     End Function
 
     Public Function Receive(Of T)(Optional seconds As Integer = 10) As T
-        Return CType(New XmlSerializer(GetType(T)).Deserialize(New StringReader(Receive(seconds))), T)
+        Return FrmMain.FromXml(Of T)(Receive(seconds))
     End Function
 
     ''' <summary>
@@ -182,15 +181,6 @@ Public Class Device
     Public Function NothingWithin(seconds As Integer) As Boolean
         Dim record As String = Nothing
         Return Not Received.TryTake(record, seconds * 1000)
-    End Function
-
-    Public Shared Function ToXml(record As Object) As String
-        Dim empty As New XmlSerializerNamespaces
-        empty.Add("", "")
-        Dim text As New StringWriter
-        Dim serializer As New XmlSerializer(record.GetType)
-        serializer.Serialize(text, record, empty)
-        Return text.ToString.Substring(text.ToString.IndexOf("?>") + 2).Trim
     End Function
 
     Public Function Listed() As Boolean

@@ -41,7 +41,7 @@ Public Class StartAndServerTests
     Public Sub MessagesAreJoinedAcrossChunksAndSplitAtEachBar()
         Program.Ui(Sub() checkReader(3).CheckState = CheckState.Checked)
         Using keypad As New Device(Program, "CONSOLE.04")
-            Dim refresh As String = Device.ToXml(New ModOldClasses.Console With {.id = 4, .instruction = "REFRESH"})
+            Dim refresh As String = FrmMain.ToXml(New ModOldClasses.Console With {.id = 4, .instruction = "REFRESH"})
             keypad.Send(refresh.Substring(0, 40), "")
             Thread.Sleep(300)
             keypad.Send(refresh.Substring(40) & "|" & refresh)

@@ -33,9 +33,9 @@ Module Device
             Dim words() As String = line.Trim.ToUpper.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)
             If words.Length = 0 Then Continue Do
             If words(0) = "TICKET" Then
-                Send(stream, ToXml(New clsPOSinfo.PosTicket With {.CategoryNr = words.Last}))
+                Send(stream, FrmMain.ToXml(New clsPOSinfo.PosTicket With {.CategoryNr = words.Last}))
             Else
-                Send(stream, ToXml(New ModOldClasses.Console With {.id = id, .instruction = words(0), .queue = If(words.Length > 1, words(1), Nothing)}))
+                Send(stream, FrmMain.ToXml(New ModOldClasses.Console With {.id = id, .instruction = words(0), .queue = If(words.Length > 1, words(1), Nothing)}))
             End If
         Loop
     End Sub

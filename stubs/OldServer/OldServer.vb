@@ -42,7 +42,7 @@ Module OldServer
     End Sub
 
     Function Answer(message As String) As String
-        Dim keypad As ModOldClasses.Console = FromXml(Of ModOldClasses.Console)(message)
+        Dim keypad As ModOldClasses.Console = FrmMain.FromXml(Of ModOldClasses.Console)(message)
         Console.WriteLine("console " & keypad.id & ": " & keypad.instruction)
         SyncLock Called
             Dim number As Integer = If(Called.ContainsKey(keypad.category), Called(keypad.category), 0)
@@ -52,7 +52,7 @@ Module OldServer
                 Case "NEXT"
                     number += 1
                     reply.display = "Number: " & Format(number, "0000")
-                    shown = ToXml(New ModOldClasses.Display With {.id = keypad.id, .display = Format(number, "0000")}) & "|"
+                    shown = FrmMain.ToXml(New ModOldClasses.Display With {.id = keypad.id, .display = Format(number, "0000")}) & "|"
                 Case "BACK"
                     number = Math.Max(0, number - 1)
                 Case "QUEUE"
@@ -60,7 +60,7 @@ Module OldServer
             End Select
             Called(keypad.category) = number
             reply.queue = Format(number, "0000")
-            Return ToXml(reply) & "|" & shown
+            Return FrmMain.ToXml(reply) & "|" & shown
         End SyncLock
     End Function
 

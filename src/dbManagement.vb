@@ -38,6 +38,7 @@ Friend Class dbManagement
     Public Function GetCalls(FromTime As Date, ToTime As Date, View As Integer) As DataTable
         Dim result As New DataTable("Calls")
         Dim counts As New Dictionary(Of String, Integer)
+        Dim first As Integer = TimeToUnix(FromTime), last As Integer = TimeToUnix(ToTime)
         Select Case View
             Case 1
                 result.Columns.Add("Category")
@@ -51,7 +52,7 @@ Friend Class dbManagement
                 Next
         End Select
         For Each row As DataRow In AllCalls.Rows
-            If row("RecTime") >= TimeToUnix(FromTime) AndAlso row("RecTime") < TimeToUnix(ToTime) Then
+            If row("RecTime") >= first AndAlso row("RecTime") < last Then
                 If View = 1 OrElse View = 2 Then
                     Dim key As String = If(View = 1, row("Category"), row("Console")).ToString
                     counts(key) = If(counts.ContainsKey(key), counts(key), 0) + 1

@@ -86,6 +86,7 @@ Public Class StartAndServerTests
                                          End Function, 60)
                 keypad.Key("REFRESH")
                 Assert.Equal("Category 8 / Queue Nr: 0", keypad.Lcd(30))
+                keypad.Dispose()
             Finally
                 restarted.Kill()
             End Try

@@ -737,12 +737,18 @@ Partial Public Class FrmMain
 
     Private Sub btnPreview_Click(sender As Object, e As EventArgs) Handles btnPreview.Click
         Using preview As New PrintPreviewDialog With {.Document = PrintDocument1}
+            ' Mono's preview keeps a controller with a status dialog that it finds on PrintDocument1, as
+            ' Mono's print dialog and an earlier preview leave, and then shows no pages.
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
             preview.ShowDialog(Me)
         End Using
     End Sub
 
     Private Sub ButtPrint_Click(sender As Object, e As EventArgs) Handles ButtPrint.Click
         Using dialog As New PrintDialog With {.Document = PrintDocument1}
+            ' Mono's print preview leaves its own preview controller on PrintDocument1 (the .NET
+            ' Framework puts the old one back): print through a standard one.
+            PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
             If dialog.ShowDialog(Me) = DialogResult.OK Then PrintDocument1.Print()
         End Using
     End Sub

@@ -65,4 +65,40 @@ Public Class DatabaseTests
         Assert.Equal("4 pages (2 wide, 2 tall)", Program.Ui(Function() Program.Form.LabelPrinting.Text))
         Assert.Equal(4, printed)
     End Sub
+
+    ''' <summary>
+    ''' Mono's print dialog and preview each leave their own controller on PrintDocument1: a print
+    ''' after a preview must still reach the printer (a CUPS job), and a preview after a print or
+    ''' after a preview must still show the page and print nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub PreviewAndPrintInAnyOrderEachGoWhereTheyShould()
+        Shown(0, Today)
+        Dim jobs As Func(Of Integer) = Function()
+                                           Using lpstat As Process = Process.Start(New ProcessStartInfo("lpstat", "-W all -o") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                                               Return lpstat.StandardOutput.ReadToEnd.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+                                           End Using
+                                       End Function
+        Dim before As Integer = jobs()
+        For Each button As Button In {Program.Form.btnPreview, Program.Form.ButtPrint, Program.Form.btnPreview, Program.Form.btnPreview}
+            Program.Form.BeginInvoke(New MethodInvoker(Sub() Program.Click(button)))
+            If button Is Program.Form.ButtPrint Then
+                RunningProgram.WaitUntil(Function() Program.Ui(Function() Application.OpenForms.Cast(Of Form).Any(Function(form) form.Text = "Print")))
+                Program.Ui(Sub() Application.OpenForms.Cast(Of Form).First(Function(form) form.Text = "Print").AcceptButton.PerformClick())
+                RunningProgram.WaitUntil(Function() jobs() = before + 1)
+                Continue For
+            End If
+            RunningProgram.WaitUntil(Function() Program.Ui(Function() Application.OpenForms.OfType(Of PrintPreviewDialog).Any))
+            Dim page As Boolean = Program.Ui(Function()
+                                                  Dim preview As PrintPreviewDialog = Application.OpenForms.OfType(Of PrintPreviewDialog).First
+                                                  Using shot As New Bitmap(preview.PrintPreviewControl.Width, preview.PrintPreviewControl.Height)
+                                                      preview.PrintPreviewControl.DrawToBitmap(shot, New Rectangle(Point.Empty, shot.Size))
+                                                      preview.Close()
+                                                      Return Enumerable.Range(0, shot.Width * shot.Height).Any(Function(n) shot.GetPixel(n Mod shot.Width, n \ shot.Width).ToArgb = Color.White.ToArgb)
+                                                  End Using
+                                              End Function)
+            Assert.True(page, "the preview shows no page")
+        Next
+        Assert.Equal(before + 1, jobs())
+    End Sub
 End Class

@@ -140,6 +140,10 @@ Public Class ConnectedClient
     ''' VB array bounds are inclusive, so this holds 256 bytes, but each read asks for at most 255.
     ''' </summary>
     Private readBuffer(BYTES_TO_READ) As Byte
+    ''' <summary>
+    ''' Keeps the bytes of a character that a read cut off until the next read completes it.
+    ''' </summary>
+    Private decoder As Text.Decoder = Text.Encoding.UTF8.GetDecoder()
 
     Dim mUsername As String
     Private mParentForm As FrmMain
@@ -169,8 +173,10 @@ Public Class ConnectedClient
         If BytesRead > 0 Then
 
             ' One read may hold part of a message or several messages, and dataReceived gets each
-            ' chunk as it came.
-            Dim message As String = System.Text.Encoding.UTF8.GetString(readBuffer, 0, BytesRead)
+            ' chunk as it came. With the bytes kept from the last read, a read gives at most one
+            ' character more than it has bytes, and chars holds that many.
+            Dim chars(BytesRead) As Char
+            Dim message As String = New String(chars, 0, decoder.GetChars(readBuffer, 0, BytesRead, chars, 0))
 
             ' Handlers run on the read callback thread, and the next read is only posted after
             ' they return.
@@ -185,6 +191,7 @@ Public Class ConnectedClient
         Try
             mClient.GetStream.BeginRead(readBuffer, 0, BYTES_TO_READ, AddressOf doRead, Nothing)
         Catch ex As Exception
+            mParentForm.removeClient(Me)
         End Try
     End Sub
     ''' <summary>

@@ -48,6 +48,20 @@ Public Class StartAndServerTests
             Assert.Equal("Category 1 / Queue Nr: 0", keypad.Lcd())
             Assert.Equal("Category 1 / Queue Nr: 0", keypad.Lcd())
         End Using
+        ' A Greek letter whose two bytes come in two reads reaches the handler whole.
+        Dim server As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        server.Start()
+        Using peer As New Net.Sockets.TcpClient("127.0.0.1", CType(server.LocalEndpoint, Net.IPEndPoint).Port)
+            Dim received As String = ""
+            Dim client As New ConnectedClient(server.AcceptTcpClient(), Program.Form, Sub(sender, message) received &= message)
+            Dim greek() As Byte = Text.Encoding.UTF8.GetBytes("Κατηγορία|")
+            peer.GetStream.Write(greek, 0, 1)
+            Thread.Sleep(300)
+            peer.GetStream.Write(greek, 1, greek.Length - 1)
+            RunningProgram.WaitUntil(Function() received.EndsWith("|"))
+            Assert.Equal("Κατηγορία|", received)
+        End Using
+        server.Stop()
     End Sub
 
     <Fact>

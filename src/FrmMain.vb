@@ -444,11 +444,14 @@ Partial Public Class FrmMain
     Private Sub ReadOldServer(link As TcpClient)
         readBuffer = New Byte(BYTES_TO_READ) {}
         Dim received As String = ""
+        ' Keeps the bytes of a character that a read cut off until the next read completes it.
+        Dim decoder As Decoder = Encoding.UTF8.GetDecoder()
         Try
             Do
                 Dim count As Integer = link.GetStream.Read(readBuffer, 0, BYTES_TO_READ)
                 If count = 0 Then Exit Do
-                received &= Encoding.UTF8.GetString(readBuffer, 0, count)
+                Dim chars(count) As Char
+                received &= New String(chars, 0, decoder.GetChars(readBuffer, 0, count, chars, 0))
                 Dim complete As String = received.Substring(0, received.LastIndexOf("|") + 1)
                 received = received.Substring(complete.Length)
                 If complete <> "" Then OnUiThread(Sub() GetXmlToConsole(complete))

@@ -102,6 +102,17 @@ Public Class KeypadTests
                 Assert.Equal("Category: 1 / Number: 0007", keypad.Lcd())
                 Assert.Equal("0007", led.Receive(Of ModOldClasses.Display).display)
                 Assert.Equal("0000", Called())
+                ' A lettered number with a Greek capital alpha, its two bytes split between two
+                ' reads, is kept whole.
+                keypad.Key("NEXT")
+                terminal.GetStream.Read(buffer, 0, buffer.Length)
+                Dim lettered As String = ChrW(&H391) & "008"
+                answer = Encoding.UTF8.GetBytes("<Display><id>3</id><display>" & lettered & "</display></Display>|")
+                terminal.GetStream.Write(answer, 0, 29)
+                Thread.Sleep(300)
+                terminal.GetStream.Write(answer, 29, answer.Length - 29)
+                RunningProgram.WaitUntil(Function() Program.Ui(Function() RecallMemmory(3)) <> "0007")
+                Assert.Equal(lettered, Program.Ui(Function() RecallMemmory(3)))
             End Using
         End Using
         peer.Stop()

@@ -51,6 +51,8 @@ Module Device
     Sub Receive(stream As NetworkStream)
         Dim buffer(4095) As Byte
         Dim received As String = ""
+        ' Keeps the bytes of a character that a read cut off until the next read completes it.
+        Dim decoder As Decoder = Encoding.UTF8.GetDecoder()
         Do
             Dim count As Integer
             Try
@@ -59,7 +61,8 @@ Module Device
                 Exit Do
             End Try
             If count = 0 Then Exit Do
-            received &= Encoding.UTF8.GetString(buffer, 0, count)
+            Dim chars(count) As Char
+            received &= New String(chars, 0, decoder.GetChars(buffer, 0, count, chars, 0))
             Do While received.Contains("|")
                 Console.WriteLine(received.Substring(0, received.IndexOf("|")).Trim)
                 received = received.Substring(received.IndexOf("|") + 1)

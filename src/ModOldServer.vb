@@ -79,7 +79,9 @@ Module ModOldServer
     End Sub
 
     Public Sub RecallFromConsole(ID As Integer)
-        Dim QueueNr As Integer = CInt(RecallMemmory(ID))
+        ' The number's digits, also of a lettered number that a display message stored ("A007"). An
+        ' empty memory gives 0, and the memory check below refuses it.
+        Dim QueueNr As Integer = Val(System.Text.RegularExpressions.Regex.Match(RecallMemmory(ID) & "", "\d*$").Value)
         Dim category As Integer = ComboConsole(ID - 1).SelectedIndex
         Dim QueueNrZero As String = Format(CInt(QueueNr), "0000")
         Dim queue As String

@@ -103,7 +103,7 @@ Public Class KeypadTests
                 Assert.Equal("0007", led.Receive(Of ModOldClasses.Display).display)
                 Assert.Equal("0000", Called())
                 ' A lettered number with a Greek capital alpha, its two bytes split between two
-                ' reads, is kept whole.
+                ' reads, is kept whole; back in the local mode, a recall shows its number.
                 keypad.Key("NEXT")
                 terminal.GetStream.Read(buffer, 0, buffer.Length)
                 Dim lettered As String = ChrW(&H391) & "008"
@@ -113,6 +113,9 @@ Public Class KeypadTests
                 terminal.GetStream.Write(answer, 29, answer.Length - 29)
                 RunningProgram.WaitUntil(Function() Program.Ui(Function() RecallMemmory(3)) <> "0007")
                 Assert.Equal(lettered, Program.Ui(Function() RecallMemmory(3)))
+                Program.Ui(Sub() Program.Form.QueueModeCombo.SelectedIndex = 0)
+                keypad.Key("RECALL")
+                Assert.Equal("Succesfull! / Number: 0008", keypad.Lcd())
             End Using
         End Using
         peer.Stop()

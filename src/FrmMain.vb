@@ -138,7 +138,7 @@ Partial Public Class FrmMain
             ' The category, its last called number and, below that, its last issued ticket.
             root.Nodes.Add("Category " & category, "Category " & category).Nodes.Add("0000").Nodes.Add("0000")
         Next
-        CreateArayTools()
+        CreateArrayTools()
 
         For Each saved As Control In SavedControls().Concat(PrintChoices())
             Dim value As String = GetSetting("Queue_Terminal", "StartUp", saved.Name, "")
@@ -191,7 +191,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
-    '---------the controls that Module1.CreateArayTools makes
+    '---------the controls that Module1.CreateArrayTools makes
     Public Sub CheckReader_Checked(sender As Object, e As EventArgs)
         SaveSetting("Queue_Terminal", "StartUp", "CheckReader" & checkReader.IndexOf(sender), sender.Checked)
     End Sub
@@ -598,7 +598,7 @@ Partial Public Class FrmMain
             .TicketNumber = If(CheckPrintLetter.Checked, GetCatLetter(CatId) & Format(issuedNr, "000"), Format(issuedNr, "0000"))}
         If CheckPrintCategory.Checked Then printed.CategoryName = Text_Encoding(category.Name)
         If CheckPrintWaiting.Checked Then printed.PeopleWaiting = (issuedNr - calledNr).ToString
-        If CheckPrintAverage.Checked Then printed.AVGtime = CurentAgvTime(CatId + 1).ToString
+        If CheckPrintAverage.Checked Then printed.AVGtime = CurrentAvgTime(CatId + 1).ToString
         If CheckPrintTime.Checked Then printed.LastServiceTime = Format(LastTimeService(CatId + 1), "HH:mm")
         If CheckSubMessage.Checked Then printed.Note = Text_Encoding(TextBoxTicketMessage.Text)
         Return printed
@@ -650,7 +650,7 @@ Partial Public Class FrmMain
 
     Private Sub ButClearAll_Click(sender As Object, e As EventArgs) Handles ButClearAll.Click
         BtnClearTree_Click(sender, e)
-        For Each memory As String() In {RecallMemmory, RecallMemmoryCat, CenterDisplayMemory1, CenterDisplayMemory2}
+        For Each memory As String() In {RecallMemory, RecallMemoryCat, CenterDisplayMemory1, CenterDisplayMemory2}
             Array.Clear(memory, 0, memory.Length)
         Next
         For Each samples As Queue In {AverageSamplesQueue1, AverageSamplesQueue2, AverageSamplesQueue3, AverageSamplesQueue4, AverageSamplesQueue5, AverageSamplesQueue6}
@@ -707,17 +707,17 @@ Partial Public Class FrmMain
                 stream.Write(data, 0, data.Length)
             End Using
             Using response As FtpWebResponse = request.GetResponse()
-                FTP_sersponse = response.StatusDescription
+                FTP_Response = response.StatusDescription
             End Using
-            FTP_οΚ = True
+            FTP_OK = True
         Catch ex As Exception
-            FTP_οΚ = False
+            FTP_OK = False
             FTP_Error = ex.Message
-            FTP_sersponse = ex.Message
+            FTP_Response = ex.Message
         End Try
         Invoke(New MethodInvoker(Sub()
-                                     LabelFTPStatus.Text = FTP_sersponse
-                                     CheckFTP.Checked = FTP_οΚ
+                                     LabelFTPStatus.Text = FTP_Response
+                                     CheckFTP.Checked = FTP_OK
                                  End Sub))
     End Sub
 
@@ -727,7 +727,7 @@ Partial Public Class FrmMain
             Dim category As TreeNode = TreeView1.Nodes(0).Nodes(CatId)
             records.Add(New clsFTPUploads.Category With {.Checked = category.Nodes(0).Nodes(0).Checked, .CategoryName = category.Name,
                 .Queue = category.Nodes(0).Text, .PeopleWaiting = (CInt(category.Nodes(0).Nodes(0).Text) - CInt(category.Nodes(0).Text)).ToString,
-                .AVGtime = CurentAgvTime(CatId + 1).ToString, .LastServiceTime = Format(LastTimeService(CatId + 1), "HH:mm"),
+                .AVGtime = CurrentAvgTime(CatId + 1).ToString, .LastServiceTime = Format(LastTimeService(CatId + 1), "HH:mm"),
                 .ClientInfo = TextFTPClientTitle.Text, .UpDateTime = Format(Now, "dd/MM/yyyy HH:mm:ss")})
         Next
         Return ToXml(records)

@@ -81,7 +81,7 @@ Module ModOldServer
     Public Sub RecallFromConsole(ID As Integer)
         ' The number's digits, also of a lettered number that a display message stored ("A007"). An
         ' empty memory gives 0, and the memory check below refuses it.
-        Dim QueueNr As Integer = Val(System.Text.RegularExpressions.Regex.Match(RecallMemmory(ID) & "", "\d*$").Value)
+        Dim QueueNr As Integer = Val(System.Text.RegularExpressions.Regex.Match(RecallMemory(ID) & "", "\d*$").Value)
         Dim category As Integer = ComboConsole(ID - 1).SelectedIndex
         Dim QueueNrZero As String = Format(CInt(QueueNr), "0000")
         Dim queue As String
@@ -103,7 +103,7 @@ Module ModOldServer
         End If
         ' In VB a string compared to Nothing is also equal when it is empty, so an empty memory
         ' counts as no recall.
-        If RecallMemmory(ID) = Nothing Then
+        If RecallMemory(ID) = Nothing Then
             Dim line1LCD As String = FrmMain.Center_Ascii_LCD("No Recall")
             Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Memory...")
             FrmMain.Send_Message_Console(ID, line1LCD, line2LCD)
@@ -172,7 +172,7 @@ Module ModOldServer
         End If
         ' The number is stored unformatted so a recall can format it again with the current letter
         ' setting.
-        RecallMemmory(ID) = QueueNr.ToString
+        RecallMemory(ID) = QueueNr.ToString
         ' Shift the main-display history before sending, because ShowCallToDisplays reads slots 0
         ' and 1. Slot 0 is the newest call. Memory1 holds the number and Memory2 holds the
         ' two-digit console ID, e.g. "A042" & "03".
@@ -421,9 +421,9 @@ FoundIt:
         Dim XMl As String = Nothing
         ' A RECALL is replayed only when memory is non-empty. Every instruction, RECALL included,
         ' is still sent over TCP below.
-        If Instruction = "RECALL" And RecallMemmory(ConnsolID) = Nothing = False Then
-            Dim QueueNr As String = RecallMemmory(ConnsolID)
-            If RecallMemmory(ConnsolID) = Nothing Then
+        If Instruction = "RECALL" And RecallMemory(ConnsolID) = Nothing = False Then
+            Dim QueueNr As String = RecallMemory(ConnsolID)
+            If RecallMemory(ConnsolID) = Nothing Then
                 Dim line1LCD As String = FrmMain.Center_Ascii_LCD("No Recall")
                 Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Memory...")
                 FrmMain.Send_Message_Console(ConnsolID, line1LCD, line2LCD)
@@ -541,7 +541,7 @@ FoundIt:
                     theSerialData = thetransform.Deserialize(theReader)
                     ' An incoming display message updates recall memory and the main-display
                     ' history the same way a local call does.
-                    RecallMemmory(theSerialData.id) = theSerialData.display
+                    RecallMemory(theSerialData.id) = theSerialData.display
                     CenterDisplayMemory1(2) = CenterDisplayMemory1(1)
                     CenterDisplayMemory2(2) = CenterDisplayMemory2(1)
 

@@ -33,8 +33,8 @@ Module Module1
     Public lngHandle_Display As String
     Public lngHandle_Printer As String
 
-    Public FTP_sersponse As String
-    Public FTP_οΚ As Boolean
+    Public FTP_Response As String
+    Public FTP_OK As Boolean
     Public FTP_To_Publish As Boolean
     Public FTP_Trying_Again As Integer
     Public FTP_Error As String
@@ -82,7 +82,7 @@ Module Module1
     ''' create the arraytools for reconize the checkboxes, buttons, combo boxes etc        
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub CreateArayTools()
+    Public Sub CreateArrayTools()
 
         Dim Console_name_List As New List(Of String)
         Dim Console As String
@@ -195,7 +195,7 @@ Module Module1
 
         Dim Client_List As New List(Of String)
         Dim Client_Combo As String
-        Dim Compo_ClientList As ComboBox
+        Dim Client_ComboBox As ComboBox
 
         Try
             For y As Integer = 1 To 20
@@ -205,21 +205,21 @@ Module Module1
             Next
 
             For Each Client_Combo In Client_List
-                Compo_ClientList = New ComboBox
-                Compo_ClientList.Name = "ComboClient" & ComboClient.Count
+                Client_ComboBox = New ComboBox
+                Client_ComboBox.Name = "ComboClient" & ComboClient.Count
                 Dim X As Integer = FrmMain.TreeView1.Nodes.Item(0).Nodes.Count
                 ' Exactly the first eight child nodes are loaded. A tree with fewer, or a saved
                 ' index of eight or more, throws, and the message goes to ListBox1.
                 For X = 0 To 7
-                    Compo_ClientList.Items.Add(FrmMain.TreeView1.Nodes.Item(0).Nodes.Item(X).Text)
+                    Client_ComboBox.Items.Add(FrmMain.TreeView1.Nodes.Item(0).Nodes.Item(X).Text)
                 Next
-                Compo_ClientList.SelectedIndex = CInt(GetSetting("Queue_Terminal", "ComboSettings", "ComboClient" & ComboClient.Count, 0)) ' καλείται κατά την αρχικοποίηση της φόρμας
-                FrmMain.GroupClients.Controls.Add(Compo_ClientList)
-                Compo_ClientList.Location = New Point(100, 30 + ComboClient.Count * 20)
-                Compo_ClientList.TabIndex = ComboClient.Count
-                ComboClient.Add(Compo_ClientList)
+                Client_ComboBox.SelectedIndex = CInt(GetSetting("Queue_Terminal", "ComboSettings", "ComboClient" & ComboClient.Count, 0)) ' καλείται κατά την αρχικοποίηση της φόρμας
+                FrmMain.GroupClients.Controls.Add(Client_ComboBox)
+                Client_ComboBox.Location = New Point(100, 30 + ComboClient.Count * 20)
+                Client_ComboBox.TabIndex = ComboClient.Count
+                ComboClient.Add(Client_ComboBox)
 
-                AddHandler Compo_ClientList.SelectedIndexChanged, AddressOf FrmMain.CompoClient_SelectedIndexChanged
+                AddHandler Client_ComboBox.SelectedIndexChanged, AddressOf FrmMain.CompoClient_SelectedIndexChanged
 
             Next
         Catch ex As Exception
@@ -237,18 +237,18 @@ Module Module1
             Next
 
             For Each Console_Combo In Console_List
-                Dim CompoConsole As New ComboBox
-                CompoConsole.Name = "ComboConsoles" & ComboConsole.Count
+                Dim Console_ComboBox As New ComboBox
+                Console_ComboBox.Name = "ComboConsoles" & ComboConsole.Count
                 Dim X As Integer = FrmMain.TreeView1.Nodes.Item(0).Nodes.Count
                 For X = 0 To 7
-                    CompoConsole.Items.Add(FrmMain.TreeView1.Nodes.Item(0).Nodes.Item(X).Text)
+                    Console_ComboBox.Items.Add(FrmMain.TreeView1.Nodes.Item(0).Nodes.Item(X).Text)
                 Next
-                CompoConsole.SelectedIndex = CInt(GetSetting("Queue_Terminal", "ComboSettings", "ComboConsole" & ComboConsole.Count, 0))
-                FrmMain.GroupConsoles.Controls.Add(CompoConsole)
-                CompoConsole.Location = New Point(110, 50 + ComboConsole.Count * 20)
-                CompoConsole.TabIndex = ComboConsole.Count
-                ComboConsole.Add(CompoConsole)
-                AddHandler CompoConsole.SelectedIndexChanged, AddressOf FrmMain.ComboConsole_SelectedIndexChanged
+                Console_ComboBox.SelectedIndex = CInt(GetSetting("Queue_Terminal", "ComboSettings", "ComboConsole" & ComboConsole.Count, 0))
+                FrmMain.GroupConsoles.Controls.Add(Console_ComboBox)
+                Console_ComboBox.Location = New Point(110, 50 + ComboConsole.Count * 20)
+                Console_ComboBox.TabIndex = ComboConsole.Count
+                ComboConsole.Add(Console_ComboBox)
+                AddHandler Console_ComboBox.SelectedIndexChanged, AddressOf FrmMain.ComboConsole_SelectedIndexChanged
 
 
             Next
@@ -288,7 +288,7 @@ Module Module1
                     For Each x In AverageSamplesQueue1
                         SumFromQueue += x
                     Next
-                    CurentAgvTime(Category) = CInt(SumFromQueue / AverageSamplesQueue1.Count)
+                    CurrentAvgTime(Category) = CInt(SumFromQueue / AverageSamplesQueue1.Count)
                 End If
             Case 2
                 If AverageSamplesQueue2.Count = 0 Then
@@ -302,7 +302,7 @@ Module Module1
                     For Each x In AverageSamplesQueue2
                         SumFromQueue += x
                     Next
-                    CurentAgvTime(Category) = CInt(SumFromQueue / AverageSamplesQueue2.Count)
+                    CurrentAvgTime(Category) = CInt(SumFromQueue / AverageSamplesQueue2.Count)
                 End If
             Case 3
             ' Categories 3 to 6 only refresh LastTimeService below.
@@ -590,16 +590,16 @@ Module Module1
     ''' <summary>
     ''' Indexed by category number, 1 and 2 in the averaging code.
     ''' </summary>
-    Public CurentAgvTime(8) As Integer
+    Public CurrentAvgTime(8) As Integer
     Public LastTimeService(8) As DateTime
-    Public RecallMemmory(32) As String
-    Public RecallMemmoryCat(32) As String
+    Public RecallMemory(32) As String
+    Public RecallMemoryCat(32) As String
 
     Public CenterDisplayMemory1(4) As String
     Public CenterDisplayMemory2(4) As String
 
     ''' <summary>
-    ''' Indexed 1 to 20 by CreateArayTools.
+    ''' Indexed 1 to 20 by CreateArrayTools.
     ''' </summary>
     Public DisplayRedirect(30) As Integer
 

@@ -32,7 +32,7 @@ Public Class KeypadTests
             Assert.Equal("0001", led.Receive(Of ModOldClasses.Display).display)
             Assert.Equal("FLASH", led.Receive(Of ModOldClasses.Display).instruction)
             Assert.Equal("0001", Called())
-            Assert.Equal("1", Program.Ui(Function() RecallMemmory(3)))
+            Assert.Equal("1", Program.Ui(Function() RecallMemory(3)))
         End Using
     End Sub
 
@@ -111,8 +111,8 @@ Public Class KeypadTests
                 terminal.GetStream.Write(answer, 0, 29)
                 Thread.Sleep(300)
                 terminal.GetStream.Write(answer, 29, answer.Length - 29)
-                RunningProgram.WaitUntil(Function() Program.Ui(Function() RecallMemmory(3)) <> "0007")
-                Assert.Equal(lettered, Program.Ui(Function() RecallMemmory(3)))
+                RunningProgram.WaitUntil(Function() Program.Ui(Function() RecallMemory(3)) <> "0007")
+                Assert.Equal(lettered, Program.Ui(Function() RecallMemory(3)))
                 Program.Ui(Sub() Program.Form.QueueModeCombo.SelectedIndex = 0)
                 keypad.Key("RECALL")
                 Assert.Equal("Succesfull! / Number: 0008", keypad.Lcd())

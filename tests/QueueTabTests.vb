@@ -25,12 +25,12 @@ Public Class QueueTabTests
     Public Sub ClearTreeZeroesTheNumbersAndClearAllTheMemoriesAndDisplaysToo()
         SetNumbers(0, "0005", "0009")
         Program.Ui(Sub()
-                       RecallMemmory(3) = "5"
+                       RecallMemory(3) = "5"
                        CenterDisplayMemory1(0) = "0005"
                        AverageSamplesQueue1.Enqueue(5)
                        Program.Click(Program.Form.BtnClearTree)
                    End Sub)
-        Assert.Equal({"0000", "0000", "5"}, Program.Ui(Function() {Program.Form.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text, Program.Form.TreeView1.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Text, RecallMemmory(3)}))
+        Assert.Equal({"0000", "0000", "5"}, Program.Ui(Function() {Program.Form.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text, Program.Form.TreeView1.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Text, RecallMemory(3)}))
         SetNumbers(0, "0005", "0009")
         Program.Ui(Sub() checkDisplay(2).CheckState = CheckState.Checked)
         Using led3 As New Device(Program, "LED.03")
@@ -38,7 +38,7 @@ Public Class QueueTabTests
             Assert.Equal("0000", led3.Receive(Of ModOldClasses.Display).display)
         End Using
         Assert.Equal({"0000", "0000", Nothing, Nothing, "0"}, Program.Ui(Function() {Program.Form.TreeView1.Nodes(0).Nodes(0).Nodes(0).Text, Program.Form.TreeView1.Nodes(0).Nodes(0).Nodes(0).Nodes(0).Text,
-                                                                                 RecallMemmory(3), CenterDisplayMemory1(0), AverageSamplesQueue1.Count.ToString}))
+                                                                                 RecallMemory(3), CenterDisplayMemory1(0), AverageSamplesQueue1.Count.ToString}))
     End Sub
 
     <Fact>

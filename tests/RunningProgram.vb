@@ -86,7 +86,7 @@ Public Class RunningProgram
                    box.CheckState = CheckState.Unchecked
                    box.ForeColor = SystemColors.ControlText
                Next
-               For Each memory As Array In {RecallMemmory, CenterDisplayMemory1, CenterDisplayMemory2, DisplayRedirect}
+               For Each memory As Array In {RecallMemory, CenterDisplayMemory1, CenterDisplayMemory2, DisplayRedirect}
                    Array.Clear(memory, 0, memory.Length)
                Next
                ComboConsole.ForEach(Sub(combo) combo.SelectedIndex = 0)

@@ -327,7 +327,7 @@ Partial Public Class FrmMain
         Dim id As Integer = keypad.id
         If Not checkReader(id - 1).Checked Then Exit Sub
         If QueueModeCombo.SelectedIndex = 1 Then
-            ColsoleIstruction(id, keypad.instruction, ActiveKeypad(id))
+            ConsoleInstruction(id, keypad.instruction, ActiveKeypad(id))
             Exit Sub
         End If
         Select Case keypad.instruction
@@ -354,7 +354,7 @@ Partial Public Class FrmMain
         Dim thetransform As New XmlSerializer(record.GetType)
         thetransform.Serialize(theWriter, record, empty)
         Dim xml As String = theWriter.ToString()
-        ' The record without the XML declaration, as ColsoleIstruction sends it.
+        ' The record without the XML declaration, as ConsoleInstruction sends it.
         Return xml.Substring(xml.IndexOf("?>") + 2).Trim
     End Function
 

@@ -20,7 +20,7 @@ Module ModOldServer
     ''' finished until its sound has played. Errors go to ListBox1, and the last item is selected so
     ''' it scrolls into view.
     ''' </summary>
-    Public Sub CurrectSoundCALL()
+    Public Sub PlayCallSound()
         If FrmMain.PcSound.CheckState = CheckState.Checked Then
             Try
                 My.Computer.Audio.Play(FrmMain.LabelSoundFile.Text, AudioPlayMode.WaitToComplete)
@@ -55,9 +55,9 @@ Module ModOldServer
         RefreshFromConsole(consoleID)
     End Sub
 
-    Public Sub RefreshFromConsole(ConnsolID As Integer)
+    Public Sub RefreshFromConsole(ConsoleID As Integer)
         Dim QueueNr As Integer
-        Dim CatId As Integer = ComboConsole(ConnsolID - 1).SelectedIndex
+        Dim CatId As Integer = ComboConsole(ConsoleID - 1).SelectedIndex
         QueueNr = CInt(FrmMain.TreeView1.Nodes(0).Nodes(CatId).Nodes(0).Text)
         Dim categoryName As String = FrmMain.TreeView1.Nodes(0).Nodes(CatId).Name
         Dim line1 As String
@@ -65,17 +65,17 @@ Module ModOldServer
         ' A checked issued-ticket node switches the console to the waiting layout. For example,
         ' issued 25 and called 20 shows "Waiting:  5".
         If FrmMain.TreeView1.Nodes(0).Nodes(CatId).Nodes(0).Nodes(0).Checked = True Then
-            Dim Nrbeforme As Integer = CInt(FrmMain.TreeView1.Nodes(0).Nodes(CatId).Nodes(0).Nodes(0).Text)
-            Nrbeforme = Nrbeforme - CDbl(FrmMain.TreeView1.Nodes(0).Nodes(CatId).Nodes(0).Text)
+            Dim NrWaiting As Integer = CInt(FrmMain.TreeView1.Nodes(0).Nodes(CatId).Nodes(0).Nodes(0).Text)
+            NrWaiting = NrWaiting - CDbl(FrmMain.TreeView1.Nodes(0).Nodes(CatId).Nodes(0).Text)
             line1 = "Queue Nr: " & QueueNr.ToString
-            line2 = "Waiting:  " & Nrbeforme.ToString
+            line2 = "Waiting:  " & NrWaiting.ToString
         Else
             line1 = categoryName
             line2 = "Queue Nr: " & QueueNr.ToString
         End If
         Dim Line1LCD As String = FrmMain.Center_Ascii_LCD(line1)
         Dim line2LCD As String = FrmMain.Center_Ascii_LCD(line2)
-        FrmMain.Send_Message_Console(ConnsolID, Line1LCD, line2LCD)
+        FrmMain.Send_Message_Console(ConsoleID, Line1LCD, line2LCD)
     End Sub
 
     Public Sub RecallFromConsole(ID As Integer)
@@ -202,7 +202,7 @@ Module ModOldServer
             Dim line1LCD As String = FrmMain.Center_Ascii_LCD(categoryName)
             Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Number: " & queue)
             FrmMain.Send_Message_Console(ID, line1LCD, line2LCD)
-            CurrectSoundCALL()
+            PlayCallSound()
             RecordAvgSample(CatId + 1)
             FrmMain.SaveCallDB(CatId + 1, ID, False, QueueNr)
             SendDisplaysBusy = False
@@ -212,7 +212,7 @@ Module ModOldServer
                 Dim line1LCD As String = FrmMain.Center_Ascii_LCD(categoryName)
                 Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Number: " & queue)
                 FrmMain.Send_Message_Console(ID, line1LCD, line2LCD)
-                CurrectSoundCALL()
+                PlayCallSound()
                 FrmMain.SaveCallDB(CatId + 1, ID, False, QueueNr)
                 RecordAvgSample(CatId + 1)
             Else
@@ -230,7 +230,7 @@ Module ModOldServer
     ''' Returns False at the first target that still fails after its retries, and skips every target
     ''' after it. Main display flags are read from the registry on each call.
     ''' </summary>
-    Public Function ShowCallToDisplays(ID As Integer, Queue As String, FlashBuzer As Boolean, ErrorShow As Boolean) As Boolean
+    Public Function ShowCallToDisplays(ID As Integer, Queue As String, FlashBuzzer As Boolean, ErrorShow As Boolean) As Boolean
         Dim NameString As String = "Display "
         Dim Main1 As Boolean = CBool(GetSetting("Queue_Terminal", "StartUp", "ChkMainDisp1", CStr(False)))
         Dim Main2 As Boolean = CBool(GetSetting("Queue_Terminal", "StartUp", "ChkMainDisp2", CStr(False)))
@@ -241,20 +241,20 @@ Module ModOldServer
             Dim displayUsername As String = "DISPLAY." & Format(ID, "00")
             For Each client As ConnectedClient In FrmMain.clients
                 If client.Username = displayUsername Then
-                    Dim theIstruction As New clsPOSinfo.StaticScreenRow
-                    theIstruction.Queue = Queue
+                    Dim theRow As New clsPOSinfo.StaticScreenRow
+                    theRow.Queue = Queue
                     ' The category text comes from the console's selected category, not from the
                     ' display.
-                    theIstruction.Category = FrmMain.TreeView1.Nodes(0).Nodes(ComboConsole(ID - 1).SelectedIndex).Text
-                    theIstruction.Pos = ID
-                    ' serialize the instruction
+                    theRow.Category = FrmMain.TreeView1.Nodes(0).Nodes(ComboConsole(ID - 1).SelectedIndex).Text
+                    theRow.Pos = ID
+                    ' serialize the row
                     Dim thetransform As New System.Xml.Serialization.XmlSerializer(GetType(StaticScreenRow))
                     Dim theWriter As New StringWriter
                     Dim empty As New XmlSerializerNamespaces
                     ' Empty prefix and namespace keep the xsi/xsd declarations out of the root
                     ' element.
                     empty.Add("", "")
-                    thetransform.Serialize(theWriter, theIstruction, empty)
+                    thetransform.Serialize(theWriter, theRow, empty)
                     Dim xml As String = theWriter.ToString()
                     ' "|" terminates each message; the receiving side splits on it.
                     client.SendMessage(xml & "|")
@@ -271,7 +271,7 @@ Module ModOldServer
                     If FrmMain.ScanDisplaysChek.Checked = True Then
                         ' we do not wait or repeat the sent
                         FrmMain.Send_To_main_Display(ID, Queue, "")
-                        If FlashBuzer = True Then
+                        If FlashBuzzer = True Then
                             ' we do not wait or repeat to sen flash or buzzer
                             FrmMain.Flash_To_main_Display(ID, True, True, True, True)
                         End If
@@ -280,7 +280,7 @@ Module ModOldServer
                     Else
                         NameString = "Display " & ID.ToString
                         If FrmMain.Send_To_main_Display(ID, Queue, "") = True Then
-                            If FlashBuzer = True Then
+                            If FlashBuzzer = True Then
                                 If FrmMain.Flash_To_main_Display(ID, True, True, True, True) = False Then
                                     Return False
                                 End If
@@ -291,8 +291,8 @@ Module ModOldServer
                                     For d = 1 To 3 Step 1
                                         NameString = "Display " & u.ToString
                                         ' AndAlso means the flash is tried only after the number
-                                        ' was sent. With FlashBuzer False no flash is sent.
-                                        If FrmMain.Send_To_main_Display(u, Queue, "") = True AndAlso (FlashBuzer = False OrElse FrmMain.Flash_To_main_Display(u, True, True, True, True) = True) Then
+                                        ' was sent. With FlashBuzzer False no flash is sent.
+                                        If FrmMain.Send_To_main_Display(u, Queue, "") = True AndAlso (FlashBuzzer = False OrElse FrmMain.Flash_To_main_Display(u, True, True, True, True) = True) Then
                                             Exit For
                                         Else
                                             If d >= 3 Then
@@ -417,35 +417,35 @@ FoundIt:
         Return categorycustomerIndex
     End Function
 
-    Public Sub ColsoleIstruction(ConnsolID As Integer, Instruction As String, OpenDV As Boolean)
+    Public Sub ConsoleInstruction(ConsoleID As Integer, Instruction As String, OpenDV As Boolean)
         Dim XMl As String = Nothing
         ' A RECALL is replayed only when memory is non-empty. Every instruction, RECALL included,
         ' is still sent over TCP below.
-        If Instruction = "RECALL" And RecallMemory(ConnsolID) = Nothing = False Then
-            Dim QueueNr As String = RecallMemory(ConnsolID)
-            If RecallMemory(ConnsolID) = Nothing Then
+        If Instruction = "RECALL" And RecallMemory(ConsoleID) = Nothing = False Then
+            Dim QueueNr As String = RecallMemory(ConsoleID)
+            If RecallMemory(ConsoleID) = Nothing Then
                 Dim line1LCD As String = FrmMain.Center_Ascii_LCD("No Recall")
                 Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Memory...")
-                FrmMain.Send_Message_Console(ConnsolID, line1LCD, line2LCD)
+                FrmMain.Send_Message_Console(ConsoleID, line1LCD, line2LCD)
             Else
-                If ShowCallToDisplays(ConnsolID, QueueNr, True, True) = True Then
+                If ShowCallToDisplays(ConsoleID, QueueNr, True, True) = True Then
                     Dim line1LCD As String = FrmMain.Center_Ascii_LCD("Succesfull!")
                     Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Number: " & QueueNr)
-                    FrmMain.Send_Message_Console(ConnsolID, line1LCD, line2LCD)
+                    FrmMain.Send_Message_Console(ConsoleID, line1LCD, line2LCD)
                 Else
                     Dim line1LCD As String = FrmMain.Center_Ascii_LCD("Error...")
                     Dim line2LCD As String = FrmMain.Center_Ascii_LCD("Updating Display")
-                    FrmMain.Send_Message_Console(ConnsolID, line1LCD, line2LCD)
+                    FrmMain.Send_Message_Console(ConsoleID, line1LCD, line2LCD)
                 End If
             End If
         End If
-        Dim NewConsolComand As New ModOldClasses.Console
-        With NewConsolComand
-            .id = ConnsolID
+        Dim NewConsoleCommand As New ModOldClasses.Console
+        With NewConsoleCommand
+            .id = ConsoleID
             .instruction = Instruction
             ' Category is always sent as 1.
             .category = 1
-            .display = Instruction & " From " & ConnsolID.ToString
+            .display = Instruction & " From " & ConsoleID.ToString
             If OpenDV = True Then
                 .opendevice = True
             Else
@@ -458,9 +458,9 @@ FoundIt:
         empty.Add("", "")
         empty.Add("", "")
         ' Here we serialize Order to XMl...
-        Dim thetransform As New System.Xml.Serialization.XmlSerializer(NewConsolComand.GetType())
+        Dim thetransform As New System.Xml.Serialization.XmlSerializer(NewConsoleCommand.GetType())
         Dim theWriter As New StringWriter
-        thetransform.Serialize(theWriter, NewConsolComand, empty)
+        thetransform.Serialize(theWriter, NewConsoleCommand, empty)
 
         XMl = theWriter.ToString()
         'trim at the start to make sure that all data comes after the start of the xml document (required for deserialize)
@@ -471,28 +471,28 @@ FoundIt:
 
     End Sub
 
-    Public Sub ErrorReplayToConsole(Address As Integer, Message As String)
+    Public Sub ErrorReplyToConsole(Address As Integer, Message As String)
     End Sub
 
     Public Sub GetXmlToConsole(Receive As String)
         Dim s As String
         Dim lineSplit() As String
         Dim theSerialData As ModOldClasses.Display
-        Dim theSerialDataConsol As ModOldClasses.Console
-        Dim categoEnd As String
-        Dim categoStart As String
+        Dim theSerialDataConsole As ModOldClasses.Console
+        Dim tagEnd As String
+        Dim tagStart As String
         'Sample string containing character '|'
         lineSplit = Split(Receive, "|")
 
         For x As Integer = 0 To lineSplit.Length - 1
             s = lineSplit.GetValue(x)
-            categoEnd = Right(s, 10)
+            tagEnd = Right(s, 10)
 
-            categoStart = Mid(s, 1, 9)
+            tagStart = Mid(s, 1, 9)
             ' A segment must start with the exact opening tag and end with the exact closing tag;
             ' surrounding whitespace makes it fail. Option Compare Text makes the tag comparison
             ' case-insensitive.
-            If categoStart = "<Console>" And categoEnd = "</Console>" Then
+            If tagStart = "<Console>" And tagEnd = "</Console>" Then
                 Try
                     ' here we have investigate our consoles.
                     s = s.Replace(vbNewLine, "")
@@ -501,26 +501,26 @@ FoundIt:
                     s = s.Replace("True", "true")
                     s = s.Replace("False", "false")
 
-                    theSerialDataConsol = New ModOldClasses.Console()
-                    Dim thetransform As New System.Xml.Serialization.XmlSerializer(theSerialDataConsol.GetType)
+                    theSerialDataConsole = New ModOldClasses.Console()
+                    Dim thetransform As New System.Xml.Serialization.XmlSerializer(theSerialDataConsole.GetType)
                     Dim theReader As New StringReader(s)
 
                     'deserialize the order
-                    theSerialDataConsol = thetransform.Deserialize(theReader)
+                    theSerialDataConsole = thetransform.Deserialize(theReader)
 
                     Dim line1LCD As String
                     Dim line2LCD As String = Nothing
-                    line1LCD = FrmMain.Center_Ascii_LCD("Category: " & theSerialDataConsol.category.ToString)
-                    If theSerialDataConsol.instruction = "QUEUE-No-" Then
+                    line1LCD = FrmMain.Center_Ascii_LCD("Category: " & theSerialDataConsole.category.ToString)
+                    If theSerialDataConsole.instruction = "QUEUE-No-" Then
                         line2LCD = FrmMain.Center_Ascii_LCD("No waiting nr")
-                    ElseIf Mid(theSerialDataConsol.instruction, 1, 4) = "NEXT" Then
-                        line2LCD = FrmMain.Center_Ascii_LCD(theSerialDataConsol.display)
+                    ElseIf Mid(theSerialDataConsole.instruction, 1, 4) = "NEXT" Then
+                        line2LCD = FrmMain.Center_Ascii_LCD(theSerialDataConsole.display)
                     Else
-                        line2LCD = FrmMain.Center_Ascii_LCD("Queue nr.: " & theSerialDataConsol.queue)
+                        line2LCD = FrmMain.Center_Ascii_LCD("Queue nr.: " & theSerialDataConsole.queue)
                     End If
                     ' The console LCD is written only when the message asks to open the device.
-                    If theSerialDataConsol.opendevice = True Then
-                        FrmMain.Send_Message_Console(theSerialDataConsol.id, line1LCD, line2LCD)
+                    If theSerialDataConsole.opendevice = True Then
+                        FrmMain.Send_Message_Console(theSerialDataConsole.id, line1LCD, line2LCD)
                     End If
                 Catch ex As Exception
                 End Try
@@ -572,9 +572,9 @@ FoundIt:
         For s = 1 To size Step 1
             If checkReader(s - 1).Checked = True Then
                 If ActiveKeypad(s) Then
-                    ColsoleIstruction(s, "REFRESH", True)
+                    ConsoleInstruction(s, "REFRESH", True)
                 Else
-                    ColsoleIstruction(s, "REFRESH", False)
+                    ConsoleInstruction(s, "REFRESH", False)
                 End If
             End If
         Next

@@ -11,7 +11,7 @@ Imports System.Xml.Serialization
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    Private I As Integer
+    Private currentPage As Integer
     Private MyDB As dbManagement
     Private hw As clsComputerInfo
 
@@ -200,7 +200,7 @@ Partial Public Class FrmMain
         SaveSetting("Queue_Terminal", "StartUp", "checkDisplay" & checkDisplay.IndexOf(sender), sender.Checked)
     End Sub
 
-    Public Sub CheckDisplay_MouseClick(sender As Object, e As EventArgs)
+    Public Sub CheckDisplay_MouseHover(sender As Object, e As EventArgs)
         ' The display whose menu is open stays the pointed one.
         If Not ContextOptionDisplay.Visible Then CheckDisplayPointed = checkDisplay.IndexOf(sender) + 1
     End Sub
@@ -209,12 +209,12 @@ Partial Public Class FrmMain
         SaveSetting("Queue_Terminal", "CheckSettings", "CheckClient" & checkClient.IndexOf(sender), sender.Checked)
     End Sub
 
-    Public Sub CheckClient_MouseClick(sender As Object, e As EventArgs)
+    Public Sub CheckClient_MouseHover(sender As Object, e As EventArgs)
         Dim pc As String = "PC." & Format(checkClient.IndexOf(sender) + 1, "00")
         c.Text = pc & If(FindClient(pc) Is Nothing, " not connected", " connected")
     End Sub
 
-    Public Sub CompoClient_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Public Sub ComboClient_SelectedIndexChanged(sender As Object, e As EventArgs)
         SaveSetting("Queue_Terminal", "ComboSettings", "ComboClient" & ComboClient.IndexOf(sender), sender.SelectedIndex)
     End Sub
 
@@ -775,7 +775,7 @@ Partial Public Class FrmMain
                 pages.Add(pages.Count, New pageDetails With {.startCol = columnRun(0), .columns = columnRun(1), .startRow = rowRun(0), .rows = rowRun(1)})
             Next
         Next
-        I = 0
+        currentPage = 0
         LabelPrinting.Text = pages.Count & " pages (" & maxPagesWide & " wide, " & maxPagesTall & " tall)"
     End Sub
 
@@ -799,7 +799,7 @@ Partial Public Class FrmMain
     End Function
 
     Private Sub PrintDocument1_PrintPage(sender As Object, e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim page As pageDetails = pages(I)
+        Dim page As pageDetails = pages(currentPage)
         Dim top As Integer = e.MarginBounds.Top
         ' Drawn in points (0.72 to a hundredth of an inch): Mono's printing sets text in points
         ' whatever the page unit.
@@ -817,8 +817,8 @@ Partial Public Class FrmMain
             Next
             top += height
         Next
-        I += 1
-        e.HasMorePages = I < pages.Count
+        currentPage += 1
+        e.HasMorePages = currentPage < pages.Count
     End Sub
 
     '---------the window

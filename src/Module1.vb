@@ -151,7 +151,7 @@ Module Module1
                 Display_CheckBox.Checked = GetSetting("Queue_Terminal", "StartUp", "checkDisplay" & checkDisplay.Count - 1, False)
                 Display_CheckBox.ContextMenuStrip = FrmMain.ContextOptionDisplay
                 AddHandler Display_CheckBox.CheckStateChanged, AddressOf FrmMain.CheckDisplay_Checked
-                AddHandler Display_CheckBox.MouseHover, AddressOf FrmMain.CheckDisplay_MouseClick
+                AddHandler Display_CheckBox.MouseHover, AddressOf FrmMain.CheckDisplay_MouseHover
 
             Next
 
@@ -186,7 +186,7 @@ Module Module1
                 ' Client checkbox states are read from the "CheckSettings" section, not "StartUp".
                 Client_CheckBox.Checked = GetSetting("Queue_Terminal", "CheckSettings", "CheckClient" & checkClient.Count - 1, False)
                 AddHandler Client_CheckBox.CheckStateChanged, AddressOf FrmMain.CheckClient_Checked
-                AddHandler Client_CheckBox.MouseHover, AddressOf FrmMain.CheckClient_MouseClick
+                AddHandler Client_CheckBox.MouseHover, AddressOf FrmMain.CheckClient_MouseHover
 
             Next
 
@@ -219,7 +219,7 @@ Module Module1
                 Client_ComboBox.TabIndex = ComboClient.Count
                 ComboClient.Add(Client_ComboBox)
 
-                AddHandler Client_ComboBox.SelectedIndexChanged, AddressOf FrmMain.CompoClient_SelectedIndexChanged
+                AddHandler Client_ComboBox.SelectedIndexChanged, AddressOf FrmMain.ComboClient_SelectedIndexChanged
 
             Next
         Catch ex As Exception

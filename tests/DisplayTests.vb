@@ -15,7 +15,7 @@ Public Class DisplayTests
         Program.Ui(Sub()
                        checkReader(2).CheckState = CheckState.Checked
                        checkDisplay(2).CheckState = CheckState.Checked
-                       Program.Form.CheckDisplay_MouseClick(checkDisplay(4), EventArgs.Empty)
+                       Program.Form.CheckDisplay_MouseHover(checkDisplay(4), EventArgs.Empty)
                        Program.Form.ContextOptionDisplay.Show(checkDisplay(4), Point.Empty)
                        Program.Form.ToolStripComboDisplay.Text = "to 3"
                        Program.Form.ContextOptionDisplay.Close()

@@ -51,7 +51,7 @@ Module ModOldServer
         ' The padded text becomes a plain number, e.g. "0012" becomes "11". No lower bound is
         ' applied, so 0 becomes -1.
         value = CDbl(value) - 1
-        FrmMain.TreeView1.Nodes(0).Nodes(category).Nodes(0).Text = value.ToString
+        FrmMain.TreeView1.Nodes(0).Nodes(category).Nodes(0).Text = value
         RefreshFromConsole(consoleID)
     End Sub
 
@@ -83,14 +83,13 @@ Module ModOldServer
         ' empty memory gives 0, and the memory check below refuses it.
         Dim QueueNr As Integer = Val(System.Text.RegularExpressions.Regex.Match(RecallMemory(ID) & "", "\d*$").Value)
         Dim category As Integer = ComboConsole(ID - 1).SelectedIndex
-        Dim QueueNrZero As String = Format(CInt(QueueNr), "0000")
         Dim queue As String
         If FrmMain.CheckDispLetter.Checked = True Then
             ' Both forms are four characters: the category letter plus three digits (e.g. "A007")
             ' or four digits ("0007").
-            queue = GetCatLetter(category) & Format(CInt(QueueNr), "000")
+            queue = GetCatLetter(category) & Format(QueueNr, "000")
         Else
-            queue = QueueNrZero
+            queue = Format(QueueNr, "0000")
         End If
 
         ' Red text on the display checkbox means the displays are switched off. This is reported
@@ -163,10 +162,10 @@ Module ModOldServer
 
         ' Example: a last called "0041" gives 42, shown as "0042" or "A042".
         QueueNr = QueueNr + 1
-        Dim QueueNrZero As String = Format(CInt(QueueNr), "0000")
+        Dim QueueNrZero As String = Format(QueueNr, "0000")
         Dim queue As String
         If FrmMain.CheckDispLetter.Checked = True Then
-            queue = GetCatLetter(CatId) & Format(CInt(QueueNr), "000")
+            queue = GetCatLetter(CatId) & Format(QueueNr, "000")
         Else
             queue = QueueNrZero
         End If
@@ -255,9 +254,8 @@ Module ModOldServer
                     ' element.
                     empty.Add("", "")
                     thetransform.Serialize(theWriter, theRow, empty)
-                    Dim xml As String = theWriter.ToString()
                     ' "|" terminates each message; the receiving side splits on it.
-                    client.SendMessage(xml & "|")
+                    client.SendMessage(theWriter.ToString() & "|")
                     AddedNewDisplay = True
                     Exit For
                 End If
@@ -286,7 +284,7 @@ Module ModOldServer
                                 End If
                             End If
                             ' if display is successful send, check for redirects
-                            For u = 1 To CInt(DisplayRedirect.Length - 1) Step 1
+                            For u = 1 To DisplayRedirect.Length - 1 Step 1
                                 If DisplayRedirect(u) = ID Then
                                     For d = 1 To 3 Step 1
                                         NameString = "Display " & u.ToString
@@ -421,7 +419,7 @@ FoundIt:
         Dim XMl As String = Nothing
         ' A RECALL is replayed only when memory is non-empty. Every instruction, RECALL included,
         ' is still sent over TCP below.
-        If Instruction = "RECALL" And RecallMemory(ConsoleID) = Nothing = False Then
+        If Instruction = "RECALL" And RecallMemory(ConsoleID) <> Nothing Then
             Dim QueueNr As String = RecallMemory(ConsoleID)
             If RecallMemory(ConsoleID) = Nothing Then
                 Dim line1LCD As String = FrmMain.Center_Ascii_LCD("No Recall")
@@ -446,16 +444,10 @@ FoundIt:
             ' Category is always sent as 1.
             .category = 1
             .display = Instruction & " From " & ConsoleID.ToString
-            If OpenDV = True Then
-                .opendevice = True
-            Else
-                .opendevice = False
-            End If
+            .opendevice = OpenDV
         End With
-        Dim x As Int32
         Dim empty As XmlSerializerNamespaces
         empty = New XmlSerializerNamespaces
-        empty.Add("", "")
         empty.Add("", "")
         ' Here we serialize Order to XMl...
         Dim thetransform As New System.Xml.Serialization.XmlSerializer(NewConsoleCommand.GetType())
@@ -464,8 +456,7 @@ FoundIt:
 
         XMl = theWriter.ToString()
         'trim at the start to make sure that all data comes after the start of the xml document (required for deserialize)
-        x = XMl.IndexOf("<Console>")
-        XMl = XMl.Substring(x)
+        XMl = XMl.Substring(XMl.IndexOf("<Console>"))
 
         FrmMain.Send_TCP_Message(XMl)
 
@@ -485,7 +476,7 @@ FoundIt:
         lineSplit = Split(Receive, "|")
 
         For x As Integer = 0 To lineSplit.Length - 1
-            s = lineSplit.GetValue(x)
+            s = lineSplit(x)
             tagEnd = Right(s, 10)
 
             tagStart = Mid(s, 1, 9)
@@ -568,14 +559,10 @@ FoundIt:
     Public Sub RefreshAllConsoles()
         ' Consoles are numbered from 1; checkReader is indexed from 0 and ActiveKeypad by console
         ' number.
-        Dim size As Integer = checkReader.LongCount
+        Dim size As Integer = checkReader.Count
         For s = 1 To size Step 1
             If checkReader(s - 1).Checked = True Then
-                If ActiveKeypad(s) Then
-                    ConsoleInstruction(s, "REFRESH", True)
-                Else
-                    ConsoleInstruction(s, "REFRESH", False)
-                End If
+                ConsoleInstruction(s, "REFRESH", ActiveKeypad(s))
             End If
         Next
     End Sub
@@ -586,10 +573,8 @@ FoundIt:
         theDisplay.id = DispId
         theDisplay.opendevice = OpenDV
         theDisplay.instruction = Instruction
-        Dim x As Int32
         Dim empty As XmlSerializerNamespaces
         empty = New XmlSerializerNamespaces
-        empty.Add("", "")
         empty.Add("", "")
         ' Here we serialize Order to XMl...
         Dim thetransform As New System.Xml.Serialization.XmlSerializer(theDisplay.GetType())
@@ -598,8 +583,7 @@ FoundIt:
 
         XMl = theWriter.ToString()
         'trim at the start to make sure that all data comes after the start of the xml document (required for deserialize)
-        x = XMl.IndexOf("<Display>")
-        XMl = XMl.Substring(x)
+        XMl = XMl.Substring(XMl.IndexOf("<Display>"))
 
         FrmMain.Send_TCP_Message(XMl)
 
@@ -613,7 +597,7 @@ FoundIt:
         ' While this flag is set, call paths in scan mode wait 300 ms once before sending.
         ScanDisplaysBusy = True
         FrmMain.ToolStripStatusLabel2.BackColor = Color.Yellow
-        Dim Size As Integer = checkDisplay.LongCount()
+        Dim Size As Integer = checkDisplay.Count
         For d = 1 To Size Step 1
             ' The 100 ms pause comes before every display, including skipped ones, so a scan takes
             ' at least Size × 100 ms.

@@ -24,7 +24,7 @@ Module Module1
     Public Read_terminal As String
     Public Const M_D_code As String = "ROU97341"
     ''' <summary>
-    ''' Arrays sized (32) or (33) below hold 33 or 34 slots, so index 32 is valid alongside this
+    ''' Arrays sized by it or (33) below hold 33 or 34 slots, so index 32 is valid alongside this
     ''' count.
     ''' </summary>
     Public Const Total_Consoles As Integer = 32
@@ -207,10 +207,9 @@ Module Module1
             For Each Client_Combo In Client_List
                 Client_ComboBox = New ComboBox
                 Client_ComboBox.Name = "ComboClient" & ComboClient.Count
-                Dim X As Integer = FrmMain.TreeView1.Nodes.Item(0).Nodes.Count
                 ' Exactly the first eight child nodes are loaded. A tree with fewer, or a saved
                 ' index of eight or more, throws, and the message goes to ListBox1.
-                For X = 0 To 7
+                For X As Integer = 0 To 7
                     Client_ComboBox.Items.Add(FrmMain.TreeView1.Nodes.Item(0).Nodes.Item(X).Text)
                 Next
                 Client_ComboBox.SelectedIndex = CInt(GetSetting("Queue_Terminal", "ComboSettings", "ComboClient" & ComboClient.Count, 0)) ' καλείται κατά την αρχικοποίηση της φόρμας
@@ -239,8 +238,7 @@ Module Module1
             For Each Console_Combo In Console_List
                 Dim Console_ComboBox As New ComboBox
                 Console_ComboBox.Name = "ComboConsoles" & ComboConsole.Count
-                Dim X As Integer = FrmMain.TreeView1.Nodes.Item(0).Nodes.Count
-                For X = 0 To 7
+                For X As Integer = 0 To 7
                     Console_ComboBox.Items.Add(FrmMain.TreeView1.Nodes.Item(0).Nodes.Item(X).Text)
                 Next
                 Console_ComboBox.SelectedIndex = CInt(GetSetting("Queue_Terminal", "ComboSettings", "ComboConsole" & ComboConsole.Count, 0))
@@ -558,11 +556,9 @@ Module Module1
         End If
 
 
-        Dim EncodeName = System.Text.Encoding.GetEncoding(NameCodePage)
-        Dim buffer As Byte() = EncodeName.GetBytes(TextStr) ' μετατρέπει την ελληνική λέξη σε Byte(), windows-1251 for Bulgarian language, CodePages (CP-1253 for greek)
+        Dim TargetEncoding = System.Text.Encoding.GetEncoding(NameCodePage)
+        Dim buffer As Byte() = TargetEncoding.GetBytes(TextStr) ' μετατρέπει την ελληνική λέξη σε Byte(), windows-1251 for Bulgarian language, CodePages (CP-1253 for greek)
 
-        If NameCodePage = "windows-1251" Then
-        End If
         ' Each encoded byte becomes the character of the same number (ISO-8859-1, on every system),
         ' so the printer path, which writes one byte per character, sends the target code page bytes.
         Text_Encoding = System.Text.Encoding.GetEncoding("iso-8859-1").GetString(buffer)
@@ -573,8 +569,7 @@ Module Module1
     ''' </summary>
     Public Function UnicodeStringToBytes(str As String) As Byte()
 
-        Dim nBuff As Byte() = System.Text.Encoding.Unicode.GetBytes(str)
-        Return nBuff
+        Return System.Text.Encoding.Unicode.GetBytes(str)
 
     End Function
 
@@ -592,8 +587,8 @@ Module Module1
     ''' </summary>
     Public CurrentAvgTime(8) As Integer
     Public LastTimeService(8) As DateTime
-    Public RecallMemory(32) As String
-    Public RecallMemoryCat(32) As String
+    Public RecallMemory(Total_Consoles) As String
+    Public RecallMemoryCat(Total_Consoles) As String
 
     Public CenterDisplayMemory1(4) As String
     Public CenterDisplayMemory2(4) As String

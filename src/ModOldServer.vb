@@ -374,16 +374,16 @@ Module ModOldServer
     ''' outside the Try, so category ID-1 must exist.
     ''' </summary>
     Public Function FindConsoleCategory(ID As Integer) As Integer
-        Dim categorycustomer As String = "Console" & ID.ToString
+        Dim nodeName As String = "Console" & ID.ToString
         Dim i As Integer
         Dim j As Integer
-        Dim categorycustomerIndex As Integer
-        categorycustomerIndex = FrmMain.TreeView1.Nodes(0).Nodes(ID - 1).Nodes(0).Nodes.Count
+        Dim categoryIndex As Integer
+        categoryIndex = FrmMain.TreeView1.Nodes(0).Nodes(ID - 1).Nodes(0).Nodes.Count
         Try
             For i = 0 To FrmMain.TreeView1.Nodes(0).Nodes.Count - 1
                 For j = 0 To FrmMain.TreeView1.Nodes(0).Nodes(i).Nodes(0).Nodes.Count - 1
-                    If FrmMain.TreeView1.Nodes(0).Nodes(i).Nodes(0).Nodes(j).Name = categorycustomer Then
-                        categorycustomerIndex = i
+                    If FrmMain.TreeView1.Nodes(0).Nodes(i).Nodes(0).Nodes(j).Name = nodeName Then
+                        categoryIndex = i
                         GoTo FoundIt
                     End If
                 Next
@@ -391,20 +391,20 @@ Module ModOldServer
         Catch ex As Exception
         End Try
 FoundIt:
-        Return categorycustomerIndex
+        Return categoryIndex
     End Function
 
     Public Function FindDisplayCategory(ID As Integer) As Integer
-        Dim categorycustomer As String = "Display" & ID.ToString
+        Dim nodeName As String = "Display" & ID.ToString
         Dim i As Integer
         Dim j As Integer
-        Dim categorycustomerIndex As Integer
-        categorycustomerIndex = FrmMain.TreeView1.Nodes(0).Nodes(ID - 1).Nodes(0).Nodes.Count
+        Dim categoryIndex As Integer
+        categoryIndex = FrmMain.TreeView1.Nodes(0).Nodes(ID - 1).Nodes(0).Nodes.Count
         Try
             For i = 0 To FrmMain.TreeView1.Nodes(0).Nodes.Count - 1
                 For j = 0 To FrmMain.TreeView1.Nodes(0).Nodes(i).Nodes(0).Nodes.Count - 1
-                    If FrmMain.TreeView1.Nodes(0).Nodes(i).Nodes(0).Nodes(j).Name = categorycustomer Then
-                        categorycustomerIndex = i
+                    If FrmMain.TreeView1.Nodes(0).Nodes(i).Nodes(0).Nodes(j).Name = nodeName Then
+                        categoryIndex = i
                         GoTo FoundIt
                     End If
                 Next
@@ -412,7 +412,7 @@ FoundIt:
         Catch ex As Exception
         End Try
 FoundIt:
-        Return categorycustomerIndex
+        Return categoryIndex
     End Function
 
     Public Sub ConsoleInstruction(ConsoleID As Integer, Instruction As String, OpenDV As Boolean)

@@ -126,13 +126,13 @@ Module Module1
 
                 ' An empty setting compares equal to Nothing, so DisplayRedirect keeps its
                 ' previous value. A stored "to 3" is reduced to "3" in any letter case.
-                Dim SelectedCat As String = GetSetting("Queue_Terminal", "StartUp", "DisplayTo" & y.ToString, "")
-                If SelectedCat <> Nothing Then
-                    DisplayRedirect(y) = Replace(SelectedCat, "to ", "", 1, , vbTextCompare)
+                Dim SelectedRedirect As String = GetSetting("Queue_Terminal", "StartUp", "DisplayTo" & y.ToString, "")
+                If SelectedRedirect <> Nothing Then
+                    DisplayRedirect(y) = Replace(SelectedRedirect, "to ", "", 1, , vbTextCompare)
                 End If
                 ' The raw setting is appended with no separator, so "to 3" gives the label
                 ' "Display 1to 3".
-                Display_name_List.Add("Display " & y.ToString & SelectedCat)
+                Display_name_List.Add("Display " & y.ToString & SelectedRedirect)
 
             Next
 
